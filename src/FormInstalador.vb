@@ -86,7 +86,7 @@ Public Class FormInstalador
 
                     End If
 
-                    My.Computer.FileSystem.DeleteFile(CaminhoLocal.ToString & "CalmeDex.zip", FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently)
+                    My.Computer.FileSystem.DeleteFile(CaminhoLocal.ToString & "CalmeDex.zip")
 
                     CriarAtalho(CaminhoLocalProgramaAlvaTo + "CalmeDex\CalmeDex\AlvaTo - Gestao Comercial.exe")
 
