@@ -46,10 +46,11 @@ Public Class FormInstalador
             Dim hostFTP As String = "<FTP_USER>"
             Dim userFTP As String = "<FTP_PASSWORD>"
 
-            Dim FTPClient As WebClient = New WebClient
-            FTPClient.Credentials = New NetworkCredential(hostFTP, userFTP)
+            Using FTPClient As WebClient = New WebClient
+                FTPClient.Credentials = New NetworkCredential(hostFTP, userFTP)
 
-            FTPClient.DownloadFile(CaminhoFTP & "/CalmeDex.zip", (CaminhoLocal.ToString & "CalmeDex.zip"))
+                FTPClient.DownloadFile(CaminhoFTP & "/CalmeDex.zip", (CaminhoLocal.ToString & "CalmeDex.zip"))
+            End Using
 
             Try
 
