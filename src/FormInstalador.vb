@@ -43,11 +43,11 @@ Public Class FormInstalador
 
             Dim CaminhoLocalProgramaAlvaTo As String = My.Computer.FileSystem.SpecialDirectories.MyDocuments + "\"
 
-            Dim hostFTP As String = "<FTP_USER>"
-            Dim userFTP As String = "<FTP_PASSWORD>"
+            Dim usuarioFTP As String = "<FTP_USER>"
+            Dim senhaFTP As String = "<FTP_PASSWORD>"
 
             Using FTPClient As WebClient = New WebClient
-                FTPClient.Credentials = New NetworkCredential(hostFTP, userFTP)
+                FTPClient.Credentials = New NetworkCredential(usuarioFTP, senhaFTP)
 
                 FTPClient.DownloadFile(CaminhoFTP & "/CalmeDex.zip", (CaminhoLocal.ToString & "CalmeDex.zip"))
             End Using
