@@ -1,7 +1,6 @@
 Imports System.ComponentModel
 Imports System.IO
 Imports System.Net
-Imports System.IO.StreamReader
 Imports System.IO.Compression
 Public Class FormInstalador
 
@@ -49,45 +48,45 @@ Public Class FormInstalador
             Using FTPClient As WebClient = New WebClient
                 FTPClient.Credentials = New NetworkCredential(usuarioFTP, senhaFTP)
 
-                FTPClient.DownloadFile(CaminhoFTP & "/CalmeDex.zip", (CaminhoLocal.ToString & "CalmeDex.zip"))
+                FTPClient.DownloadFile(CaminhoFTP & "/CalmeDex.zip", CaminhoLocal & "CalmeDex.zip")
             End Using
 
             Try
 
-                If Not File.Exists((CaminhoLocal.ToString & "CalmeDex.zip")) Then
+                If Not File.Exists(CaminhoLocal & "CalmeDex.zip") Then
 
                     MessageBox.Show("Arquivo ZIP não existe no local", "Não Existe ZIP", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 Else
                     If Not File.Exists(CaminhoLocalProgramaAlvaTo & "CalmeDex\InstaladorCalmeDex.exe") Then
 
-                        System.IO.Compression.ZipFile.ExtractToDirectory(CaminhoLocal.ToString & "CalmeDex.zip", CaminhoLocalProgramaAlvaTo)
+                        System.IO.Compression.ZipFile.ExtractToDirectory(CaminhoLocal & "CalmeDex.zip", CaminhoLocalProgramaAlvaTo)
 
 
                     Else
-                        If My.Computer.FileSystem.DirectoryExists(CaminhoLocal.ToString & "CalmeDex") Then
-                            My.Computer.FileSystem.DeleteDirectory(CaminhoLocal.ToString & "CalmeDex", FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently)
+                        If My.Computer.FileSystem.DirectoryExists(CaminhoLocal & "CalmeDex") Then
+                            My.Computer.FileSystem.DeleteDirectory(CaminhoLocal & "CalmeDex", FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently)
                         End If
 
-                        System.IO.Compression.ZipFile.ExtractToDirectory(CaminhoLocal.ToString & "CalmeDex.zip", CaminhoLocal)
+                        System.IO.Compression.ZipFile.ExtractToDirectory(CaminhoLocal & "CalmeDex.zip", CaminhoLocal)
 
                         Dim CaminhoLocalSemTerminador As String = CaminhoLocal & "CalmeDex\CalmeDex"
 
                         Dim files As String() = Directory.GetFiles(CaminhoLocalSemTerminador)
                         For Each f As String In files
                             If Not Path.GetFileName(f).Contains("ACBr") And Not Path.GetFileName(f).Contains("dllsat") Then
-                                My.Computer.FileSystem.CopyFile(f.ToString, CaminhoLocalProgramaAlvaTo + "CalmeDex\CalmeDex\" & Path.GetFileName(f), True)
+                                My.Computer.FileSystem.CopyFile(f, CaminhoLocalProgramaAlvaTo + "CalmeDex\CalmeDex\" & Path.GetFileName(f), True)
                             End If
 
                         Next
 
                         Dim Diretorio As String() = Directory.GetDirectories(CaminhoLocalSemTerminador)
                         For Each d As String In Diretorio
-                            My.Computer.FileSystem.CopyDirectory(d.ToString, CaminhoLocalProgramaAlvaTo + "CalmeDex\CalmeDex\" & Path.GetFileName(d), True)
+                            My.Computer.FileSystem.CopyDirectory(d, CaminhoLocalProgramaAlvaTo + "CalmeDex\CalmeDex\" & Path.GetFileName(d), True)
                         Next
 
                     End If
 
-                    My.Computer.FileSystem.DeleteFile(CaminhoLocal.ToString & "CalmeDex.zip")
+                    My.Computer.FileSystem.DeleteFile(CaminhoLocal & "CalmeDex.zip")
 
                     CriarAtalho(CaminhoLocalProgramaAlvaTo + "CalmeDex\CalmeDex\AlvaTo - Gestao Comercial.exe")
 
